@@ -1,4 +1,4 @@
-<%@ Page Language="vb" AutoEventWireup="false" CodeFile="NSSurgicalSiteInfection.aspx.vb"
+<%@ Page Language="vb" AutoEventWireup="false" CodeBehind="NSSurgicalSiteInfection.aspx.vb"
     Inherits="NS_SurgicalSiteInfection" %>
 
 <!DOCTYPE html>

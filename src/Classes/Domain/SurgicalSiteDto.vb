@@ -1,0 +1,52 @@
+Namespace Cylaza.Sysatro.CAS.Domain
+    Public Class SurgicalSiteDto
+        Public Property Mhcode As String
+        Public Property Docode As String
+        Public Property Uscode As String
+        Public Property Ptno As String
+        Public Property Ipno As String
+        Public Property SurPdCode As String
+        Public Property ProcDate As Date
+        Public Property EventDet As String
+        Public Property SpecDrainage As String
+        Public Property SpecPain As String
+        Public Property SpecLocalized As String
+        Public Property SpecRedness As String
+        Public Property SpecFever As String
+        Public Property SpecIncision As String
+        Public Property SpecWound As String
+        Public Property SpecAbscess As String
+        Public Property SpecHepothermia As String
+        Public Property LabPositive As String
+        Public Property LabPosBlood As String
+        Public Property LabBlood As String
+        Public Property LabOrganisms As String
+        Public Property DetectDet As String
+        Public Property SurType As String
+        Public Property SurDuration As String
+        Public Property Redo As String
+        Public Property Prosthetic As String
+        Public Property MultiProcedures As String
+        Public Property PageMode As Integer
+        Public Property RiskDM As String
+        Public Property RiskGlycos As String
+        Public Property Obesity As String
+        Public Property Anemia As String
+        Public Property ConInfect As String
+        Public Property Longstay As String
+        Public Property HairRemoval As String
+        Public Property SurgeryRoutine As String
+        Public Property Obstetrics As String
+        Public Property AntibioticGiven As String
+        Public Property Prophylaxis As String
+        Public Property SurgicalDocTeam As String
+        Public Property SurgicalNurseTeam As String
+        Public Property AnaesTeam As String
+        Public Property OnsetDate As Date
+        Public Property PatHistory As String
+        Public Property Antibiogram As String
+        Public Property Readmission As String
+        Public Property PatientOutcome As String
+        Public Property NewPageMode As String
+    End Class
+End Namespace
