@@ -11,6 +11,8 @@
     <link rel="stylesheet" href="../css/EMRStyle.css" type="text/css" />
     <link rel="stylesheet" href="../css/EMRPatientRecord.css" type="text/css" />
     <link rel="stylesheet" type="text/css" href="../CSS/jquery.datetimepicker.css" />
+    <script type="text/javascript" src="../Scripts/jquery.js"></script>
+    <script type="text/javascript" src="../Scripts/jquery-ui.js"></script>
     <script type="text/javascript" src="../scripts/jquery.blockUI.js"></script>
     <script type="text/javascript" src="../js/jsDate.js"></script>
     <script type="text/javascript" src="../Scripts/timepicker.js"></script>

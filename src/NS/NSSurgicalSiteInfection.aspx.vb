@@ -394,6 +394,12 @@ Partial Class NS_SurgicalSiteInfection
         End Try
     End Sub
 
+    <System.Web.Services.WebMethod(EnableSession:=True)>
+    Public Shared Function GetSurgeryNames(ByVal text As String) As List(Of String())
+        Dim dtSurg As DataTable = New IPSurgeryRequestBLL().GetSurgeryNameByType("", text, HttpContext.Current.Session("HoCode"), False, "")
+        Return dtSurg.Rows.Cast(Of DataRow)().Select(Function(dr) New String() {dr("SRC_CODE"), dr("SRC_DESC")}).ToList()
+    End Function
+
     Sub BindValues(PtNo As String, IpNo As String, DoCode As String)
         Try
             Dim dtTbl As New DataTable
