@@ -69,9 +69,7 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub ViewPrevious_OpensARecordAndCloses()
-        Dim page As New SsiPage()
-        page.FillForm()
-        page.PostBack("btnSave")
+        Dim page = SsiPage.Saved()
         Using b As New Browser(page.PtNo)
             b.Find("#btnView").Click()
             b.WaitUntil(Function() b.Driver.FindElements(By.Id("tblItemgrid")).Any(Function(e) e.Displayed))
@@ -87,6 +85,23 @@ Public Class BrowserTests
             b.WaitUntil(Function() b.Find("#tabOne > .GridDetails").Displayed)
             Assert.Equal("", b.Value("txtProcedure"))
             Assert.False(b.Find("#btClose").Displayed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ViewPrevious_PagesTheListTenRowsAPage()
+        Dim ptNo = SsiPage.Saved().PtNo
+        For i = 2 To 11
+            Dim page As New SsiPage(ptNo)
+            page.FillForm()
+            page.PostBack("btnSave")
+        Next
+        Using b As New Browser(ptNo)
+            b.Find("#btnView").Click()
+            b.WaitUntil(Function() b.Driver.FindElements(By.CssSelector("#divPager a")).Count = 2)
+            Assert.Equal(10, b.Driver.FindElements(By.CssSelector("#tblItemgrid tr")).Where(Function(r) r.Displayed).Count())
+            b.Driver.FindElements(By.CssSelector("#divPager a"))(1).Click()
+            Assert.Equal({"11"}, b.Driver.FindElements(By.CssSelector("#tblItemgrid tr")).Where(Function(r) r.Displayed).Select(Function(r) r.FindElement(By.TagName("td")).Text))
         End Using
     End Sub
 End Class

@@ -3,9 +3,7 @@ Public Class FormTests
     Private Const Saved As String = "ShowError('Info','Data Saved');"
 
     Private Shared Function SavedPage() As SsiPage
-        Dim page As New SsiPage()
-        page.FillForm()
-        page.PostBack("btnSave")
+        Dim page = SsiPage.Saved()
         Assert.Contains(Saved, page.Html)
         Return page
     End Function
@@ -40,6 +38,17 @@ Public Class FormTests
         page.PostBack("btnSave")
         Assert.Contains("ShowError('Warning','" & warning & "');", page.Html)
         Assert.DoesNotContain(Saved, page.Html)
+        ViewPrevious(page)
+        Assert.Empty(page.Values("RptItemDetails$", "hidReqSlNo"))
+    End Sub
+
+    <Fact>
+    Public Sub Save_TheDatabaseRefuses_ShowsTheErrorAndSavesNothing()
+        Dim page As New SsiPage()
+        page.FillForm()
+        page.Fields("txtRedo") = New String("x"c, 60)
+        page.PostBack("btnSave")
+        Assert.Contains("ShowError('Error','Error while saving data');", page.Html)
         ViewPrevious(page)
         Assert.Empty(page.Values("RptItemDetails$", "hidReqSlNo"))
     End Sub

@@ -6,9 +6,7 @@ Public Class PrintViewerTests
 
     <Fact>
     Public Sub Viewer_ShowsTheSavedRecordOfThatPatientOnly()
-        Dim page As New SsiPage()
-        page.FillForm()
-        page.PostBack("btnSave")
+        Dim page = SsiPage.Saved()
         Dim saved = Report(page, page.PtNo)
         Assert.Contains("Appendicectomy", saved)
         Assert.Contains("03/05/2026 09:30:00", saved)
@@ -20,9 +18,7 @@ Public Class PrintViewerTests
 
     <Fact>
     Public Sub Preview_OpensTheViewerWithTheRecord()
-        Dim page As New SsiPage()
-        page.FillForm()
-        page.PostBack("btnSave")
+        Dim page = SsiPage.Saved()
         Using b As New Browser(page.PtNo)
             b.Find("#btnPrint").Click()
             b.WaitUntil(Function() b.Driver.WindowHandles.Count = 2)

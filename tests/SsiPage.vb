@@ -15,6 +15,14 @@ Public Class SsiPage
         Load(client.GetStringAsync(Url).Result)
     End Sub
 
+    ' A new patient's page after a save of the full form.
+    Public Shared Function Saved() As SsiPage
+        Dim page As New SsiPage()
+        page.FillForm()
+        page.PostBack("btnSave")
+        Return page
+    End Function
+
     Private Sub Load(page As String)
         Html = page
         Fields = New Dictionary(Of String, String)
