@@ -7,13 +7,13 @@ Public Class Browser
     Implements IDisposable
     Public ReadOnly Driver As ChromeDriver
 
-    Public Sub New(ptNo As String)
+    Public Sub New(page As SsiPage)
         Dim options As New ChromeOptions With {.BinaryLocation = "/usr/bin/chromium"}
         options.AddArguments("--headless", "--no-sandbox", "--disable-gpu", "--disable-quic", "--no-first-run",
                              "--disable-background-networking", "--disable-component-update", "--disable-sync", "--window-size=1400,1000")
         options.SetLoggingPreference(LogType.Browser, LogLevel.All)
         Driver = New ChromeDriver(ChromeDriverService.CreateDefaultService("/usr/bin", "chromedriver"), options)
-        Driver.Navigate().GoToUrl(New SsiPage(ptNo).Url)
+        Driver.Navigate().GoToUrl(page.Url)
     End Sub
 
     Public Function Find(css As String) As IWebElement

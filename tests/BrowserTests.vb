@@ -2,13 +2,9 @@ Imports OpenQA.Selenium
 
 ' The client jobs of the SSI page in headless Chromium.
 Public Class BrowserTests
-    Private Shared Function NewPatient() As String
-        Return New SsiPage().PtNo
-    End Function
-
     <Fact>
     Public Sub Open_RunsWithoutScriptErrors()
-        Using b As New Browser(NewPatient())
+        Using b As New Browser(New SsiPage())
             b.WaitUntil(Function() b.Find("#txtProDate").GetAttribute("class") IsNot Nothing)
             Dim errors = b.Driver.Manage().Logs.GetLog(LogType.Browser).Where(Function(l) l.Level = LogLevel.Severe AndAlso
                                                                                Not l.Message.Contains("Failed to load resource"))
@@ -20,7 +16,7 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub PickTeam_TickedNamesStandInTheBoxes()
-        Using b As New Browser(NewPatient())
+        Using b As New Browser(New SsiPage())
             b.Find("#btnSurDocView").Click()
             Dim surgeons = b.Driver.FindElements(By.CssSelector(".clsChkDoctor"))
             surgeons(0).Click()
@@ -45,7 +41,7 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub ChooseProcedure_FillsNameAndCode()
-        Using b As New Browser(NewPatient())
+        Using b As New Browser(New SsiPage())
             b.ChooseProcedure("chole")
             Assert.Equal("Laparoscopic Cholecystectomy", b.Value("txtProcedure"))
             Assert.Equal("S2", b.Value("hidSurNo"))
@@ -55,7 +51,7 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub Save_WithPickedDates_SavesAndWarnsWithoutOnset()
-        Using b As New Browser(NewPatient())
+        Using b As New Browser(New SsiPage())
             b.ChooseProcedure("append")
             b.PickDate("txtProDate")
             b.PickDate("txtOnset")
@@ -70,7 +66,7 @@ Public Class BrowserTests
     <Fact>
     Public Sub ViewPrevious_OpensARecordAndCloses()
         Dim page = SsiPage.Saved()
-        Using b As New Browser(page.PtNo)
+        Using b As New Browser(page)
             b.Find("#btnView").Click()
             b.WaitUntil(Function() b.Driver.FindElements(By.Id("tblItemgrid")).Any(Function(e) e.Displayed))
             Assert.False(b.Find("#tabOne > .GridDetails").Displayed)
@@ -90,13 +86,11 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub ViewPrevious_PagesTheListTenRowsAPage()
-        Dim ptNo = SsiPage.Saved().PtNo
+        Dim page = SsiPage.Saved()
         For i = 2 To 11
-            Dim page As New SsiPage(ptNo)
-            page.FillForm()
-            page.PostBack("btnSave")
+            SsiPage.Saved(page.PtNo)
         Next
-        Using b As New Browser(ptNo)
+        Using b As New Browser(page)
             b.Find("#btnView").Click()
             b.WaitUntil(Function() b.Driver.FindElements(By.CssSelector("#divPager a")).Count = 2)
             Assert.Equal(10, b.Driver.FindElements(By.CssSelector("#tblItemgrid tr")).Where(Function(r) r.Displayed).Count())

@@ -19,7 +19,7 @@ Public Class PrintViewerTests
     <Fact>
     Public Sub Preview_OpensTheViewerWithTheRecord()
         Dim page = SsiPage.Saved()
-        Using b As New Browser(page.PtNo)
+        Using b As New Browser(page)
             b.Find("#btnPrint").Click()
             b.WaitUntil(Function() b.Driver.WindowHandles.Count = 2)
             b.Driver.SwitchTo().Window(b.Driver.WindowHandles(1))

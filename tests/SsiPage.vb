@@ -15,9 +15,9 @@ Public Class SsiPage
         Load(client.GetStringAsync(Url).Result)
     End Sub
 
-    ' A new patient's page after a save of the full form.
-    Public Shared Function Saved() As SsiPage
-        Dim page As New SsiPage()
+    ' A patient's page (a new patient's by default) after a save of the full form.
+    Public Shared Function Saved(Optional ptNo As String = Nothing) As SsiPage
+        Dim page As New SsiPage(ptNo)
         page.FillForm()
         page.PostBack("btnSave")
         Return page
