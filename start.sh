@@ -19,7 +19,7 @@ if [ -n "$need" ]; then
     apt-get update -q
     DEBIAN_FRONTEND=noninteractive apt-get install -y -q --no-install-recommends $need
 fi
-[ -d node_modules ] || npm ci --no-audit --no-fund
+[ node_modules/.package-lock.json -nt package-lock.json ] || npm ci --no-audit --no-fund
 
 # Build: App.dll and Npgsql into src/bin, the npm files to the paths the page names.
 dotnet build src/App.vbproj -nologo -v q
@@ -28,7 +28,9 @@ copy jquery/tmp/jquery.js Scripts/jquery.js
 copy jquery-ui-dist/jquery-ui.js Scripts/jquery-ui.js
 copy jquery-ui-themes/themes/cupertino/jquery-ui.css jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css
 copy jquery-ui-themes/themes/cupertino/images/. jqueryui/css/cupertino/images
-copy jquery-datetimepicker/build/jquery.datetimepicker.full.js Scripts/jquery.datetimepicker.js
+# The picker with the date parser and mouse wheel it needs, in the one file the page loads.
+(cd node_modules && cat php-date-formatter/js/php-date-formatter.js jquery-mousewheel/jquery.mousewheel.js \
+    jquery-datetimepicker/jquery.datetimepicker.js) >src/Scripts/jquery.datetimepicker.js
 copy jquery-datetimepicker/build/jquery.datetimepicker.min.css CSS/jquery.datetimepicker.css
 copy moment/moment.js Scripts/momentjs/moment.js
 copy jquery-blockui/jquery.blockUI.js scripts/jquery.blockUI.js

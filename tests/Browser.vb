@@ -34,15 +34,22 @@ Public Class Browser
     Public Sub ChooseProcedure(text As String)
         Find("#txtProcedure").Clear()
         Find("#txtProcedure").SendKeys(text)
-        WaitUntil(Function() Find("#divLookupGrid").Displayed)
+        WaitUntil(Function() Find("#divLookupGrid tr").Displayed)
         Find("#divLookupGrid tr").Click()
     End Sub
 
-    ' Opens the date-time picker of the input and picks today in it.
-    Public Sub PickDate(id As String)
+    ' Opens the date-time picker of the input, picks that day of the month it shows and that hour
+    ' of its time list (clicked by script, as the list shows only a few hours at a time),
+    ' then clicks elsewhere.
+    Public Sub PickDate(id As String, day As Integer, hour As Integer)
         Find("#" & id).Click()
         WaitUntil(Function() Driver.FindElements(By.CssSelector(".xdsoft_datetimepicker")).Any(Function(e) e.Displayed))
-        Driver.FindElements(By.CssSelector(".xdsoft_datetimepicker")).First(Function(e) e.Displayed).FindElement(By.CssSelector("td.xdsoft_today")).Click()
+        Dim picker = Driver.FindElements(By.CssSelector(".xdsoft_datetimepicker")).First(Function(e) e.Displayed)
+        picker.FindElement(By.CssSelector("td.xdsoft_date:not(.xdsoft_other_month)[data-date='" & day & "']")).Click()
+        WaitUntil(Function()
+                      Driver.ExecuteScript("arguments[0].click();", picker.FindElement(By.CssSelector(".xdsoft_time[data-hour='" & hour & "']")))
+                      Return True
+                  End Function)
         Find("body").Click()
     End Sub
 

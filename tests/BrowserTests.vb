@@ -43,6 +43,7 @@ Public Class BrowserTests
     Public Sub ChooseProcedure_FillsNameAndCode()
         Using b As New Browser(New SsiPage())
             b.ChooseProcedure("chole")
+            Threading.Thread.Sleep(2000)
             Assert.Equal("Laparoscopic Cholecystectomy", b.Value("txtProcedure"))
             Assert.Equal("S2", b.Value("hidSurNo"))
             Assert.False(b.Find("#divLookupGrid").Displayed)
@@ -50,16 +51,23 @@ Public Class BrowserTests
     End Sub
 
     <Fact>
-    Public Sub Save_WithPickedDates_SavesAndWarnsWithoutOnset()
+    Public Sub Save_WithPickedDates_KeepsThePickedHour()
         Using b As New Browser(New SsiPage())
             b.ChooseProcedure("append")
-            b.PickDate("txtProDate")
-            b.PickDate("txtOnset")
-            Assert.Matches("^\d\d/\d\d/\d{4} \d\d:\d\d:\d\d [AP]M$", b.Value("txtOnset"))
-            Assert.Equal("Data Saved", b.Save())
-            b.ChooseProcedure("append")
-            b.PickDate("txtProDate")
+            b.PickDate("txtProDate", 10, 18)
+            Dim picked = b.Value("txtProDate")
+            Assert.Matches("^10/\d\d/\d{4} 06:00:\d\d PM$", picked)
             Assert.Equal("Enter date of onset of symptoms", b.Save())
+            b.PickDate("txtOnset", 11, 9)
+            Assert.Matches("^11/\d\d/\d{4} 09:00:\d\d AM$", b.Value("txtOnset"))
+            Assert.Equal("Data Saved", b.Save())
+            b.Find("#btnView").Click()
+            b.WaitUntil(Function() b.Find("#tblItemgrid").Displayed)
+            b.Find("#tblItemgrid input[type=image]").Click()
+            b.WaitUntil(Function() b.Value("txtProDate") = picked)
+            b.Find("#txtProDate").Click()
+            b.Find("body").Click()
+            Assert.Equal(picked, b.Value("txtProDate"))
         End Using
     End Sub
 

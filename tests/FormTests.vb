@@ -62,6 +62,7 @@ Public Class FormTests
         ViewPrevious(page)
         Assert.Equal({slno}, page.Values("RptItemDetails$", "hidReqSlNo"))
         Assert.Equal({"Appendicectomy"}, page.Values("RptItemDetails$", "hdnSurDesc"))
+        Assert.Equal({"05/03/2026 09:30:00"}, page.Values("RptItemDetails$", "hidSurProcDate"))
         Assert.Contains("SetPrevWindow();", page.Html)
     End Sub
 
