@@ -42,11 +42,13 @@ Public Class FormTests
         Assert.Empty(page.Values("RptItemDetails$", "hidReqSlNo"))
     End Sub
 
-    <Fact>
-    Public Sub Save_TheDatabaseRefuses_ShowsTheErrorAndSavesNothing()
+    <Theory>
+    <InlineData("txtRedo", "xxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxx")>
+    <InlineData("txtOnset", "08/03/2026 18:15")>
+    Public Sub Save_ARefusedValue_ShowsTheErrorAndSavesNothing(field As String, value As String)
         Dim page As New SsiPage()
         page.FillForm()
-        page.Fields("txtRedo") = New String("x"c, 60)
+        page.Fields(field) = value
         page.PostBack("btnSave")
         Assert.Contains("ShowError('Error','Error while saving data');", page.Html)
         ViewPrevious(page)

@@ -100,6 +100,7 @@ Partial Class NS_SurgicalSiteInfection
             _surgicalsiteDTO.NewPageMode = hdnNewPageMode.Value
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Throw
         End Try
     End Sub
     Sub LoadSurgeryDoctors(ByVal HoCode As String)
@@ -218,6 +219,9 @@ Partial Class NS_SurgicalSiteInfection
             RunScript("SetMainWindow();", True)
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','Error while saving data');", True)
+            RunScript("DateReset();", True)
+            RunScript("SetMainWindow();", True)
         End Try
     End Sub
     Sub LoadPrevSurgicalSiteInfections(PtNo As String, IpNo As String, DoCode As String, Optional NewPageMode As String = "")

@@ -13,7 +13,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         End Sub
 
         Public Sub ConvertToDate(ByVal text As String, ByRef value As Date, ByVal format As String)
-            Date.TryParseExact(text, format, CultureInfo.InvariantCulture, DateTimeStyles.None, value)
+            value = Date.ParseExact(text, format, CultureInfo.InvariantCulture)
         End Sub
 
         Public Sub AddToLogFile(ByVal message As String, ByVal ex As Exception, ByVal s1 As String, ByVal s2 As String)
