@@ -407,8 +407,8 @@ Partial Class NS_SurgicalSiteInfection
     Sub BindValues(PtNo As String, IpNo As String, DoCode As String)
         Try
             Dim dtTbl As New DataTable
-            Dim objNutrition As New SurgicalSiteInfectionBLL()
-            dtTbl = objNutrition.LoadPrevSurgicalSiteInfections(PtNo, IpNo, DoCode, "")
+            Dim objSurgicalSiteInfectionBll As New SurgicalSiteInfectionBLL()
+            dtTbl = objSurgicalSiteInfectionBll.LoadPrevSurgicalSiteInfections(PtNo, IpNo, DoCode, "")
             If dtTbl IsNot Nothing Then
                 RptItemDetails.DataSource = dtTbl
                 RptItemDetails.DataBind()
@@ -435,7 +435,6 @@ Partial Class NS_SurgicalSiteInfection
 
     Protected Sub RptItemDetails_ItemCommand(source As Object, e As System.Web.UI.WebControls.RepeaterCommandEventArgs) Handles RptItemDetails.ItemCommand
         Try
-            Dim rowindex As Integer = 0
             Dim ReqSlno As String
 
             Select Case e.CommandName
