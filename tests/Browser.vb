@@ -24,7 +24,7 @@ Public Class Browser
         Return Driver.FindElement(By.Id(id)).GetDomProperty("value")
     End Function
 
-    ' Retries while the UpdatePanel swaps the form: the element is gone, or its text comes back empty (Nothing).
+    ' Retries while the UpdatePanel swaps the form: the element is gone, or reading its text fails inside Selenium.
     Public Sub WaitUntil(condition As Func(Of Boolean))
         Dim wait As New WebDriverWait(Driver, TimeSpan.FromSeconds(10))
         wait.IgnoreExceptionTypes(GetType(WebDriverException), GetType(NullReferenceException))
